@@ -22,7 +22,7 @@ Public Class Form1
     Public currenttime As Integer = 3600
     Public IsRegistered = False
 
-    Public Event switchTo(ByVal sender As Form, ByVal formName As My.MyApplication.MyForms)
+    Friend Event switchTo(ByVal sender As Form, ByVal formName As My.MyApplication.MyForms)
 
     Public WithEvents TrayIcon As NotifyIcon
     Private IsShown As Boolean
@@ -109,7 +109,7 @@ Public Class Form1
                 Dim UBC As Integer = 0
                 Do Until MFiles.Length <= UBC
                     If Not MFiles(UBC).Name = "" Then
-                        FileList(FileSize) = (filename & "\" & MFiles(UBC).Name)
+                        FileList(FileSize) = (filename & IO.Path.DirectorySeparatorChar & MFiles(UBC).Name)
                         FileSize = FileSize + 1
                         ReDim Preserve FileList(FileSize)
                     End If
@@ -121,7 +121,7 @@ Public Class Form1
                 Dim UBC As Integer = 0
                 Do Until MFiles.Length <= UBC
                     If Not MFiles(UBC).Name = "" Then
-                        FileList(FileSize) = (filename & "\" & MFiles(UBC).Name)
+                        FileList(FileSize) = (filename & IO.Path.DirectorySeparatorChar & MFiles(UBC).Name)
                         FileSize = FileSize + 1
                         ReDim Preserve FileList(FileSize)
                     End If
@@ -134,7 +134,7 @@ Public Class Form1
                 Dim UBC As Integer = 0
                 Do Until MFiles.Length <= UBC
                     If Not MFiles(UBC).Name = "" Then
-                        FileList(FileSize) = (filename & "\" & MFiles(UBC).Name)
+                        FileList(FileSize) = (filename & IO.Path.DirectorySeparatorChar & MFiles(UBC).Name)
                         FileSize = FileSize + 1
                         ReDim Preserve FileList(FileSize)
                     End If
@@ -146,7 +146,7 @@ Public Class Form1
 
         Ai = 0
         Do Until MFoldersJPG.Length <= Ai
-            Additems(filename & "\" & MFoldersJPG(Ai).Name)
+            Additems(filename & IO.Path.DirectorySeparatorChar & MFoldersJPG(Ai).Name)
             Ai = Ai + 1
         Loop
     End Sub
@@ -155,7 +155,7 @@ Public Class Form1
         Dim CurrentAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly
         ' This is the folder of the executable. Changing to it makes the relative .chm and .sav
         ' names resolve there.
-        Dim StartUp As String = CurrentAssembly.Location.Substring(0, InStrRev(CurrentAssembly.Location, "\") - 1)
+        Dim StartUp As String = CurrentAssembly.Location.Substring(0, InStrRev(CurrentAssembly.Location, IO.Path.DirectorySeparatorChar) - 1)
         ChDir(StartUp)
 
         Dim fileExists, IsHelpFileExists As Boolean
@@ -494,7 +494,7 @@ Public Class Form1
         ' The wallpaper is always set from SetWall.bmp in the startup folder, so each chosen image
         ' is saved over it as a bitmap first.
         pic.Image = System.Drawing.Image.FromFile(filename)
-        savename = System.Windows.Forms.Application.StartupPath & "\SetWall.bmp"
+        savename = System.Windows.Forms.Application.StartupPath & IO.Path.DirectorySeparatorChar & "SetWall.bmp"
 
         pic.Image.Save(savename, System.Drawing.Imaging.ImageFormat.Bmp)
 

@@ -363,7 +363,12 @@ Public Class Form1
     End Sub
 
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem.Click
-        System.Diagnostics.Process.Start("Network Wallpaper Switch.chm")
+        ' Mono's shell execute never reaches xdg-open, so there the file is handed to it directly.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """Network Wallpaper Switch.chm""")
+        Else
+            System.Diagnostics.Process.Start("Network Wallpaper Switch.chm")
+        End If
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click

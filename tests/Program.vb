@@ -52,10 +52,44 @@ Public Class Program
         Dim alone = Process.Start(New ProcessStartInfo("mono", """" & GetType(Form1).Assembly.Location & """") With {.UseShellExecute = False})
         For i = 1 To 40
             If alone.WaitForExit(500) Then Return True
-            Process.Start("xdotool", "key Return").WaitForExit()
+            Process.Start("xdotool", "search --onlyvisible --name ^(Template|Register)$ windowfocus key Return").WaitForExit()
         Next
         alone.Kill()
         Return False
+    End Function
+
+    ''' <summary>Handles the window's messages until the condition holds, for 10 seconds at most.</summary>
+    Public Function Pump(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do Until condition() OrElse DateTime.Now > until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return condition()
+    End Function
+
+    ''' <summary>Runs a command to its end, as a user would from the shell, and returns what it printed.</summary>
+    Public Function Shell(ByVal command As String, ByVal arguments As String) As String
+        Dim started = Process.Start(New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim printed = started.StandardOutput.ReadToEnd()
+        started.WaitForExit()
+        Return printed
+    End Function
+
+    ''' <summary>The colour of the desktop's top left pixel, as #RRGGBB.</summary>
+    Public Function DesktopColor() As String
+        Dim pixel = Shell("import", "-window root -crop 1x1+0+0 -depth 8 txt:-")
+        Return pixel.Substring(pixel.LastIndexOf("#"), 7)
+    End Function
+
+    ''' <summary>Writes a one-colour bitmap of the given name into a folder of its own and returns its path.</summary>
+    Public Function Picture(ByVal name As String, ByVal colour As Drawing.Color) As String
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "wallpapers")).FullName
+        Using bitmap As New Drawing.Bitmap(8, 8)
+            Drawing.Graphics.FromImage(bitmap).Clear(colour)
+            bitmap.Save(Path.Combine(folder, name), Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Return Path.Combine(folder, name)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -217,12 +217,6 @@ Public Class Form1
             SetToDefault()
         End If
 
-        ' Minimizing raises SizeChanged, which hides the window to the tray because IsShown is
-        ' already True.
-        If CheckBox2.Checked = True Then
-            WindowState = FormWindowState.Minimized
-        End If
-
         If CheckBox1.Checked = True Then
             AddCurrentKey("NetworkWall", System.Reflection.Assembly.GetEntryAssembly.Location)
         Else
@@ -231,6 +225,15 @@ Public Class Form1
 
         ' Syncs the countdown with the interval that may have been loaded from settings.
         currenttime = Switch.Interval / 1000
+    End Sub
+
+    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' Minimizing raises SizeChanged, which hides the window to the tray because IsShown is
+        ' already True. It waits until the window is up: Mono hangs when SizeChanged re-creates
+        ' the window while it is first shown.
+        If CheckBox2.Checked = True Then
+            BeginInvoke(New MethodInvoker(Sub() WindowState = FormWindowState.Minimized))
+        End If
     End Sub
 
     Private Sub AddCurrentKey(ByVal name As String, ByVal path As String)
@@ -436,10 +439,11 @@ Public Class Form1
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim i As Integer = 0
 
-        ' i never changes. Each Remove shrinks SelectedItems, so index 0 is always the next
-        ' selected item, and the loop ends when none remain.
+        ' i never changes. Each Remove shrinks SelectedItems, and the loop ends when none remain.
+        ' The last selected item goes first: under Mono the items after a removed one lose their
+        ' selection.
         Do Until i >= ListBox1.SelectedItems.Count
-            ListBox1.Items.Remove(ListBox1.SelectedItems(i))
+            ListBox1.Items.Remove(ListBox1.SelectedItems(ListBox1.SelectedItems.Count - 1))
         Loop
 
         SaveSettings()

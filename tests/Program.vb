@@ -1,14 +1,17 @@
 ''' <summary>
-''' Runs the program as its own start does, in this process: the answer timer closes every modal
-''' box that it opens, noting each message box's text and each other one's title, and the job runs on the main window once it is
-''' shown, which is then closed.
+''' Runs the program as its own start does, in this process: the answer timer answers every modal
+''' box that it opens, noting each message box's text and each other one's title, and the job runs
+''' on the main window once it has loaded, which is then closed unless the job is left to end
+''' the program itself; one that is still running after 20 seconds fails. A file dialog gets the next of
+''' Choices as its file name, and is cancelled when none is left; any other box is closed.
 ''' </summary>
 Public Class Program
     Implements IDisposable
 
     Public ReadOnly Folder As String = Path.GetDirectoryName(GetType(Form1).Assembly.Location)
     Public ReadOnly Boxes As New List(Of String)
-    Public Shown As Boolean
+    Public ReadOnly Choices As New Queue(Of String)
+    Public Started As Boolean
 
     Public Sub New()
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run").Close()
@@ -18,49 +21,60 @@ Public Class Program
         Security.Loaded = False
     End Sub
 
-    Public Sub Run(Optional ByVal job As Action(Of Form1) = Nothing)
+    Public Sub Run(Optional ByVal job As Action(Of Form1) = Nothing, Optional ByVal closeAfter As Boolean = True)
         Dim answer As New Timer With {.Interval = 100}
         AddHandler answer.Tick, Sub()
                                     For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
                                         Dim message = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                         Boxes.Add(If(message Is Nothing, box.Text, message.GetValue(box)))
-                                        box.Close()
+                                        Dim ok = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Open" OrElse b.Text = "Save")
+                                        If ok IsNot Nothing AndAlso Choices.Any() Then
+                                            box.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = Choices.Dequeue()
+                                            ok.PerformClick()
+                                        Else
+                                            box.Close()
+                                        End If
                                     Next
                                 End Sub
         Dim failure As Exception = Nothing
+        Template.My.MyProject.Forms.Form1 = Nothing
         Dim main = Template.My.MyProject.Forms.Form1
-        AddHandler main.Shown, Sub()
-                                   Shown = True
+        Dim loaded As Boolean
+        AddHandler main.Load, Sub() loaded = True
+        Dim drive As New Timer With {.Interval = 100}
+        AddHandler drive.Tick, Sub()
+                                   If Not loaded Then Return
+                                   drive.Stop()
+                                   Started = True
                                    Try
                                        If job IsNot Nothing Then job(main)
                                    Catch ex As Exception
                                        failure = ex
                                    End Try
-                                   main.Close()
+                                   If closeAfter Then main.Close()
                                End Sub
+        Dim limit As New Timer With {.Interval = 20000}
+        AddHandler limit.Tick, Sub()
+                                   failure = New TimeoutException("The program did not end.")
+                                   Application.Exit()
+                               End Sub
+        limit.Start()
+        drive.Start()
         answer.Start()
         Template.My.MyProject.Application.Run(New String() {})
+        ' A window that closed while it loaded may still have a quit message on its way, which would
+        ' end the next run at once.
+        Pump(Function() False, 300)
         answer.Dispose()
+        drive.Dispose()
+        limit.Dispose()
         If failure IsNot Nothing Then Throw failure
+        If job IsNot Nothing Then Assert.True(Started, "The main window never loaded.")
     End Sub
 
-    ''' <summary>
-    ''' Starts the program in a process of its own, pressing Enter every half second to answer
-    ''' its boxes, and says whether it ended by itself within 20 seconds.
-    ''' </summary>
-    Public Function RunAlone() As Boolean
-        Dim alone = Process.Start(New ProcessStartInfo("mono", """" & GetType(Form1).Assembly.Location & """") With {.UseShellExecute = False})
-        For i = 1 To 40
-            If alone.WaitForExit(500) Then Return True
-            Process.Start("xdotool", "search --onlyvisible --name ^(Template|Register)$ windowfocus key Return").WaitForExit()
-        Next
-        alone.Kill()
-        Return False
-    End Function
-
-    ''' <summary>Handles the window's messages until the condition holds, for 10 seconds at most.</summary>
-    Public Function Pump(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim until = DateTime.Now.AddSeconds(10)
+    ''' <summary>Handles the window's messages until the condition holds, for 10 seconds or the given time at most.</summary>
+    Public Function Pump(ByVal condition As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
         Do Until condition() OrElse DateTime.Now > until
             Application.DoEvents()
             Threading.Thread.Sleep(10)

@@ -14,7 +14,8 @@ Public Class RegisterTests
     <Fact>
     Public Sub StartAfterFiftyRunsShowsRegistrationWindowAndEnds()
         File.WriteAllText(Path.Combine(Folder, "Network Wallpaper Switch.dat"), "50")
-        Assert.True(RunAlone())
+        Run(closeAfter:=False)
+        Assert.Equal({"To continue using Network Wallpaper Switch you must purchase a copy", "Register"}, Boxes.Take(2))
         Assert.Equal("50", File.ReadAllText(Path.Combine(Folder, "Network Wallpaper Switch.dat")))
     End Sub
 

@@ -10,7 +10,6 @@ Public Class StartTests
                 Assert.True(main.ListBox1.Visible)
                 Assert.Equal("Next Wallpaper Switch in 3600 Seconds", main.Label3.Text)
             End Sub)
-        Assert.True(Shown)
         Assert.StartsWith("You are running the shareware version", Boxes(0))
         Assert.Equal("1", File.ReadAllText(Path.Combine(Folder, "Network Wallpaper Switch.dat")))
         Assert.True(File.Exists(Path.Combine(Folder, "Network Wallpaper Switch.chm")))

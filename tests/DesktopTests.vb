@@ -18,11 +18,10 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub SwitchNowAndDoubleClickMakeThePictureTheDesktop()
-        Dim setWall = Path.Combine(Application.StartupPath, "SetWall.bmp")
         Run(Sub(main)
                 main.ListBox1.Items.Add(Picture("red.bmp", Drawing.Color.Red))
                 main.Button6.PerformClick()
-                Assert.True(File.Exists(setWall))
+                Assert.True(File.Exists(SetWall))
                 Assert.Equal("#FF0000", DesktopColor())
 
                 main.ListBox1.Items.Add(Picture("blue.bmp", Drawing.Color.Blue))
@@ -34,15 +33,14 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub LeftWindowsAndXSwitchTheWallpaper()
-        Dim setWall = Path.Combine(Application.StartupPath, "SetWall.bmp")
         Run(Sub(main)
                 main.ListBox1.Items.Add(Picture("green.bmp", Drawing.Color.Lime))
-                File.Delete(setWall)
+                File.Delete(SetWall)
                 Dim press = Process.Start("xdotool", "keydown x sleep 0.3 keyup x")
                 Pump(Function() press.HasExited)
-                Assert.False(File.Exists(setWall))
+                Assert.False(File.Exists(SetWall))
                 press = Process.Start("xdotool", "keydown Super_L keydown x sleep 0.3 keyup x keyup Super_L")
-                Assert.True(Pump(Function() File.Exists(setWall)))
+                Assert.True(Pump(Function() File.Exists(SetWall)))
             End Sub)
     End Sub
 

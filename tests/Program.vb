@@ -11,7 +11,8 @@ Public Class Program
     Public ReadOnly Folder As String = Path.GetDirectoryName(GetType(Form1).Assembly.Location)
     Public ReadOnly Boxes As New List(Of String)
     Public ReadOnly Choices As New Queue(Of String)
-    Public Started As Boolean
+    ''' <summary>The bitmap that each switch writes beside the program and hands to Windows.</summary>
+    Public ReadOnly SetWall As String = Path.Combine(Application.StartupPath, "SetWall.bmp")
 
     Public Sub New()
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run").Close()
@@ -39,13 +40,13 @@ Public Class Program
         Dim failure As Exception = Nothing
         Template.My.MyProject.Forms.Form1 = Nothing
         Dim main = Template.My.MyProject.Forms.Form1
-        Dim loaded As Boolean
+        Dim loaded, started As Boolean
         AddHandler main.Load, Sub() loaded = True
         Dim drive As New Timer With {.Interval = 100}
         AddHandler drive.Tick, Sub()
                                    If Not loaded Then Return
                                    drive.Stop()
-                                   Started = True
+                                   started = True
                                    Try
                                        If job IsNot Nothing Then job(main)
                                    Catch ex As Exception
@@ -69,7 +70,7 @@ Public Class Program
         drive.Dispose()
         limit.Dispose()
         If failure IsNot Nothing Then Throw failure
-        If job IsNot Nothing Then Assert.True(Started, "The main window never loaded.")
+        If job IsNot Nothing Then Assert.True(started, "The main window never loaded.")
     End Sub
 
     ''' <summary>Handles the window's messages until the condition holds, for 10 seconds or the given time at most.</summary>

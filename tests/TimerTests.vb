@@ -25,17 +25,16 @@ Public Class TimerTests
 
     <Fact>
     Public Sub TheSharewareVersionEndsAfterItsSwitches()
-        Dim setWall = Path.Combine(Application.StartupPath, "SetWall.bmp")
         Dim shareware As Form1 = Nothing
         Run(Sub(main)
                 shareware = main
                 main.ListBox1.Items.Add(Picture("red.bmp", Drawing.Color.Red))
-                File.Delete(setWall)
+                File.Delete(SetWall)
                 main.Switch.Interval = 50
             End Sub, closeAfter:=False)
         ' The last tick switches once more after Application.Exit and starts the timer again.
         shareware.Switch.Enabled = False
-        Assert.True(File.Exists(setWall))
+        Assert.True(File.Exists(SetWall))
         Assert.True(shareware.SwitchTime < 0)
     End Sub
 End Class

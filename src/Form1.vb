@@ -101,7 +101,12 @@ Public Class Form1
         Dim MFiles() As System.IO.FileInfo
         Dim MFoldersJPG() As System.IO.DirectoryInfo
         Dim Ai As Integer = 0
-        MFoldersJPG = HDD.GetDirectories
+        Try
+            MFoldersJPG = HDD.GetDirectories
+        Catch ex As UnauthorizedAccessException
+            ' A folder that the user may not read is skipped, with its subfolders.
+            Exit Sub
+        End Try
 
         Do Until Ai >= 3
             If Ai = 0 Then
@@ -243,12 +248,14 @@ Public Class Form1
         Dim R As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
 
         R.SetValue(name, path)
+        R.Close()
     End Sub
 
     Private Sub RemoveCurrentKey(ByVal name As String)
         Dim R As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         ' Passing False means a missing value is ignored rather than raising an error.
         R.DeleteValue(name, False)
+        R.Close()
     End Sub
 
     Private Sub SetToDefault()
@@ -323,20 +330,24 @@ Public Class Form1
         ST = System.IO.File.OpenText(ConfigName)
 
         Dim str As String
-        ' The text "True" or "False" is converted to Boolean.
-        CheckBox1.Checked = ST.ReadLine()
-        CheckBox2.Checked = ST.ReadLine()
-        TextBox1.Text = ST.ReadLine()
-        str = ST.ReadLine()
-
-        ' In VB, comparing a String with Nothing using = treats Nothing as "". Reading therefore
-        ' stops at end of file and also at the first blank line.
-        Do Until str = Nothing
-            ListBox1.Items.Add(str)
+        Try
+            ' The text "True" or "False" is converted to Boolean.
+            CheckBox1.Checked = ST.ReadLine()
+            CheckBox2.Checked = ST.ReadLine()
+            TextBox1.Text = ST.ReadLine()
             str = ST.ReadLine()
-        Loop
 
-        ST.Close()
+            ' The loaded list takes the place of the old one.
+            ListBox1.Items.Clear()
+            ' In VB, comparing a String with Nothing using = treats Nothing as "". Reading therefore
+            ' stops at end of file and also at the first blank line.
+            Do Until str = Nothing
+                ListBox1.Items.Add(str)
+                str = ST.ReadLine()
+            Loop
+        Finally
+            ST.Close()
+        End Try
     End Sub
 
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -383,6 +394,8 @@ Public Class Form1
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ConfigName = OpenFileDialog1.FileName
+        Else
+            Exit Sub
         End If
 
         Dim ST As IO.StreamWriter
@@ -477,7 +490,7 @@ Public Class Form1
         Dim savename As String
 
         ' The timer is paused here and restarted at the end, so a manual switch also restarts the
-        ' full interval. The early exits below return with Switch still disabled.
+        ' full interval. The empty list exit below returns with Switch still disabled.
         Switch.Enabled = False
 
 
@@ -498,10 +511,16 @@ Public Class Form1
             filename = ListBox1.Items(ran)
         End If
 
-        If System.IO.File.Exists(filename) = False Then Exit Sub
+        If System.IO.File.Exists(filename) = False Then
+            ' Only this switch is skipped: the timer runs on.
+            currenttime = Switch.Interval / 1000
+            Switch.Enabled = True
+            Exit Sub
+        End If
 
         ' The wallpaper is always set from SetWall.bmp in the startup folder, so each chosen image
         ' is saved over it as a bitmap first.
+        If pic.Image IsNot Nothing Then pic.Image.Dispose()
         pic.Image = System.Drawing.Image.FromFile(filename)
         savename = System.Windows.Forms.Application.StartupPath & IO.Path.DirectorySeparatorChar & "SetWall.bmp"
 

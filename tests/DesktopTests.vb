@@ -1,15 +1,25 @@
 Public Class DesktopTests
     Inherits Program
 
+    Private Declare Function setfsuid Lib "libc" (ByVal uid As Integer) As Integer
+
     <Fact>
-    Public Sub AddItemsTakesThePicturesOfAFolderAndItsSubfolders()
+    Public Sub AddItemsTakesThePicturesOfAFolderAndItsSubfoldersThatItMayRead()
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "folder")).FullName
         Directory.CreateDirectory(Path.Combine(folder, "sub"))
-        For Each name In {"b.bmp", "a.jpg", "c.gif", "notes.txt", Path.Combine("sub", "d.jpg")}
+        Directory.CreateDirectory(Path.Combine(folder, "locked"))
+        Shell("chmod", "700 " & Path.Combine(folder, "locked"))
+        For Each name In {"b.bmp", "a.jpg", "c.gif", "notes.txt", Path.Combine("sub", "d.jpg"), Path.Combine("locked", "e.jpg")}
             File.WriteAllText(Path.Combine(folder, name), "")
         Next
         Run(Sub(main)
-                main.Additems(folder)
+                ' Root may read every folder, so the scan reads as nobody, who may not read "locked".
+                setfsuid(65534)
+                Try
+                    main.Additems(folder)
+                Finally
+                    setfsuid(0)
+                End Try
                 Assert.Equal({"a.jpg", "b.bmp", "c.gif", Path.Combine("sub", "d.jpg"), Nothing},
                              main.FileList.Select(Function(f) If(f Is Nothing, Nothing, f.Substring(folder.Length + 1))))
                 Assert.Equal(4, main.FileSize)

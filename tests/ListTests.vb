@@ -42,11 +42,14 @@ Public Class ListTests
     End Sub
 
     <Fact>
-    Public Sub SwitchNowWithAnEmptyListSaysSoAndStopsTheTimer()
+    Public Sub SwitchNowStopsTheTimerOnlyForAnEmptyList()
         Run(Sub(main)
                 main.Button6.PerformClick()
                 Assert.Equal("No Wallpapers in List", Boxes.Last())
                 Assert.False(main.Switch.Enabled)
+                main.ListBox1.Items.Add("gone.bmp")
+                main.Button6.PerformClick()
+                Assert.True(main.Switch.Enabled)
             End Sub)
     End Sub
 End Class

@@ -25,9 +25,13 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub OpenLoadsBothBoxesTheIntervalAndTheList()
+    Public Sub OpenLoadsBothBoxesTheIntervalAndTheListInPlaceOfTheOldList()
         File.WriteAllLines(Cfg, {"False", "True", "120", "a.bmp", "b.jpg"})
         Run(Sub(main)
+                main.ListBox1.Items.Add("old.bmp")
+                main.OpenToolStripMenuItem.PerformClick()
+                Assert.Equal("Open", Boxes.Last())
+                Assert.Equal({"old.bmp"}, main.ListBox1.Items.Cast(Of String))
                 Choices.Enqueue(Cfg)
                 main.OpenToolStripMenuItem.PerformClick()
                 Assert.Equal(Cfg, File.ReadAllLines(Sav)(0))

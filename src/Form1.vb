@@ -96,63 +96,63 @@ Public Class Form1
     ''' Appends the jpg, bmp and gif files of the folder, in that order, to FileList. It then
     ''' recurses into every subfolder.
     ''' </summary>
-    Public Sub Additems(ByVal filename As String)
-        Dim HDD As New System.IO.DirectoryInfo(filename)
+    Public Sub Additems(ByVal folder As String)
+        Dim FolderInfo As New System.IO.DirectoryInfo(folder)
         Dim MFiles() As System.IO.FileInfo
-        Dim MFoldersJPG() As System.IO.DirectoryInfo
-        Dim Ai As Integer = 0
+        Dim SubFolders() As System.IO.DirectoryInfo
+        Dim i As Integer = 0
         Try
-            MFoldersJPG = HDD.GetDirectories
+            SubFolders = FolderInfo.GetDirectories
         Catch ex As UnauthorizedAccessException
             ' A folder that the user may not read is skipped, with its subfolders.
             Exit Sub
         End Try
 
-        Do Until Ai >= 3
-            If Ai = 0 Then
-                MFiles = HDD.GetFiles("*.jpg")
-                Dim UBC As Integer = 0
-                Do Until MFiles.Length <= UBC
-                    If Not MFiles(UBC).Name = "" Then
-                        FileList(FileSize) = (filename & IO.Path.DirectorySeparatorChar & MFiles(UBC).Name)
+        Do Until i >= 3
+            If i = 0 Then
+                MFiles = FolderInfo.GetFiles("*.jpg")
+                Dim FileIndex As Integer = 0
+                Do Until MFiles.Length <= FileIndex
+                    If Not MFiles(FileIndex).Name = "" Then
+                        FileList(FileSize) = (folder & IO.Path.DirectorySeparatorChar & MFiles(FileIndex).Name)
                         FileSize = FileSize + 1
                         ReDim Preserve FileList(FileSize)
                     End If
-                    UBC = UBC + 1
+                    FileIndex = FileIndex + 1
                 Loop
-                Ai = Ai + 1
-            ElseIf Ai = 1 Then
-                MFiles = HDD.GetFiles("*.bmp")
-                Dim UBC As Integer = 0
-                Do Until MFiles.Length <= UBC
-                    If Not MFiles(UBC).Name = "" Then
-                        FileList(FileSize) = (filename & IO.Path.DirectorySeparatorChar & MFiles(UBC).Name)
+                i = i + 1
+            ElseIf i = 1 Then
+                MFiles = FolderInfo.GetFiles("*.bmp")
+                Dim FileIndex As Integer = 0
+                Do Until MFiles.Length <= FileIndex
+                    If Not MFiles(FileIndex).Name = "" Then
+                        FileList(FileSize) = (folder & IO.Path.DirectorySeparatorChar & MFiles(FileIndex).Name)
                         FileSize = FileSize + 1
                         ReDim Preserve FileList(FileSize)
                     End If
-                    UBC = UBC + 1
+                    FileIndex = FileIndex + 1
                 Loop
-                Ai = Ai + 1
-            ElseIf Ai = 2 Then
-                MFiles = HDD.GetFiles("*.gif")
+                i = i + 1
+            ElseIf i = 2 Then
+                MFiles = FolderInfo.GetFiles("*.gif")
 
-                Dim UBC As Integer = 0
-                Do Until MFiles.Length <= UBC
-                    If Not MFiles(UBC).Name = "" Then
-                        FileList(FileSize) = (filename & IO.Path.DirectorySeparatorChar & MFiles(UBC).Name)
+                Dim FileIndex As Integer = 0
+                Do Until MFiles.Length <= FileIndex
+                    If Not MFiles(FileIndex).Name = "" Then
+                        FileList(FileSize) = (folder & IO.Path.DirectorySeparatorChar & MFiles(FileIndex).Name)
                         FileSize = FileSize + 1
                         ReDim Preserve FileList(FileSize)
                     End If
-                    UBC = UBC + 1
+                    FileIndex = FileIndex + 1
                 Loop
-                Ai = Ai + 1
+                i = i + 1
             End If
         Loop
 
-        Ai = 0
-        Do Until MFoldersJPG.Length <= Ai
-            Additems(filename & IO.Path.DirectorySeparatorChar & MFoldersJPG(Ai).Name)
-            Ai = Ai + 1
+        i = 0
+        Do Until SubFolders.Length <= i
+            Additems(folder & IO.Path.DirectorySeparatorChar & SubFolders(i).Name)
+            i = i + 1
         Loop
     End Sub
 

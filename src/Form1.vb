@@ -83,13 +83,8 @@ Public Class Form1
             Buff = resStr.Read(fileBuff, 0, Buff)
         Loop
 
-        file = Nothing
-        Buff = Nothing
-        fileBuff = Nothing
         resStr.Close()
         filStr.Close()
-        resStr = Nothing
-        filStr = Nothing
     End Sub
 
     ''' <summary>
@@ -163,7 +158,6 @@ Public Class Form1
         Dim StartUp As String = CurrentAssembly.Location.Substring(0, InStrRev(CurrentAssembly.Location, IO.Path.DirectorySeparatorChar) - 1)
         ChDir(StartUp)
 
-        Dim fileExists, IsHelpFileExists As Boolean
         Dim Config As IO.StreamReader
         Dim ST As IO.StreamWriter
 
@@ -198,15 +192,13 @@ Public Class Form1
             Loaded = True
         End If
 
-        IsHelpFileExists = System.IO.File.Exists("Network Wallpaper Switch.chm")
-        If IsHelpFileExists = False Then ResToFile("Network Wallpaper Switch.chm")
+        If System.IO.File.Exists("Network Wallpaper Switch.chm") = False Then ResToFile("Network Wallpaper Switch.chm")
 
         ' From here on, any failure while reading the .sav or config file is skipped silently.
         On Error Resume Next
-        fileExists = System.IO.File.Exists("Network Wallpaper Switch.sav")
         ' The .sav file holds the path of the active config file, or "X" when none has been chosen
         ' yet.
-        If fileExists = False Then
+        If System.IO.File.Exists("Network Wallpaper Switch.sav") = False Then
             ST = System.IO.File.CreateText("Network Wallpaper Switch.sav")
             ST.WriteLine("X")
             ST.Close()
@@ -317,7 +309,7 @@ Public Class Form1
             ST.WriteLine(CheckBox2.Checked)
             ST.WriteLine(TextBox1.Text)
 
-            For i = 0 To ListBox1.Items.Count - 1 Step +1
+            For i = 0 To ListBox1.Items.Count - 1
                 ST.WriteLine(ListBox1.Items(i))
             Next
 
@@ -450,12 +442,9 @@ Public Class Form1
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim i As Integer = 0
-
-        ' i never changes. Each Remove shrinks SelectedItems, and the loop ends when none remain.
-        ' The last selected item goes first: under Mono the items after a removed one lose their
-        ' selection.
-        Do Until i >= ListBox1.SelectedItems.Count
+        ' Each Remove shrinks SelectedItems, and the loop ends when none remain. The last selected
+        ' item goes first: under Mono the items after a removed one lose their selection.
+        Do Until ListBox1.SelectedItems.Count = 0
             ListBox1.Items.Remove(ListBox1.SelectedItems(ListBox1.SelectedItems.Count - 1))
         Loop
 

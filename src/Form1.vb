@@ -538,11 +538,11 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        On Error GoTo L0
+        On Error GoTo WrongInterval
 
         ' Comparing the text with numbers converts it to Double. Non-numeric text raises an error
-        ' and jumps to L0. The largest accepted value, 999999, gives 999999000 ms, which still
-        ' fits the Integer Interval.
+        ' and jumps to WrongInterval. The largest accepted value, 999999, gives 999999000 ms, which
+        ' still fits the Integer Interval.
         If TextBox1.Text > 0 And TextBox1.Text < 1000000 Then
             Switch.Interval = TextBox1.Text * 1000
             currenttime = Switch.Interval / 1000
@@ -551,7 +551,7 @@ Public Class Form1
             Switch.Enabled = True
             Exit Sub
         End If
-L0:
+WrongInterval:
         ' Setting the text re-enters TextChanged, which accepts 3600 and sets the interval to
         ' 3600000 before the message is shown.
         TextBox1.Text = 3600

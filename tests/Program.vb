@@ -63,6 +63,9 @@ Public Class Program
         drive.Start()
         answer.Start()
         Template.My.MyProject.Application.Run(New String() {})
+        ' The shareware version's last tick switches once more after Application.Exit and starts the
+        ' timer again; its next tick would call Application.Exit in the next run.
+        main.Switch.Enabled = False
         ' A window that closed while it loaded may still have a quit message on its way, which would
         ' end the next run at once.
         Pump(Function() False, 300)

@@ -32,8 +32,6 @@ Public Class TimerTests
                 File.Delete(SetWall)
                 main.Switch.Interval = 50
             End Sub, closeAfter:=False)
-        ' The last tick switches once more after Application.Exit and starts the timer again.
-        shareware.Switch.Enabled = False
         Assert.True(File.Exists(SetWall))
         Assert.True(shareware.SwitchTime < 0)
     End Sub
